@@ -129,7 +129,7 @@ namespace AxEDOfficeLib {
         
         /// <summary>
         /// The control stores an OLE color as a 32-bit value. The getter and setter convert through
-        /// AxHost so callers work with System.Drawing.Color.
+        /// ColorTranslator, as AxHost's helpers do, so callers work with System.Drawing.Color.
         /// </summary>
         [DesignerSerializationVisibilityAttribute(DesignerSerializationVisibility.Hidden)]
         [DispId(4)]
@@ -140,14 +140,14 @@ namespace AxEDOfficeLib {
                     throw new AxHost.InvalidActiveXStateException("BorderColor", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
                 // Converts the stored OLE color to a Color. A setter round trip through
-                // GetOleColorFromColor keeps the two representations consistent.
-                return AxHost.GetColorFromOleColor(this.ocx.BorderColor);
+                // ColorTranslator.ToOle keeps the two representations consistent.
+                return ColorTranslator.FromOle(((int)(this.ocx.BorderColor)));
             }
             set {
                 if ((this.ocx == null)) {
                     throw new AxHost.InvalidActiveXStateException("BorderColor", AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                this.ocx.BorderColor = AxHost.GetOleColorFromColor(value);
+                this.ocx.BorderColor = ((uint)(ColorTranslator.ToOle(value)));
             }
         }
         
@@ -2387,6 +2387,28 @@ namespace AxEDOfficeLib {
                 this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(EDOfficeLib._DEDOfficeEvents));
             }
             catch (System.Exception ) {
+            }
+        }
+        
+        /// <summary>
+        /// Off Windows, Mono's AxHost hosts no ActiveX control: its CreateHandle throws and GetOcx
+        /// stays null. There the host's part is done here, once: the control is made by its ProgID,
+        /// the sink is created, and the multicaster is advised on the control's connection point,
+        /// which is what AxHost.ConnectionPointCookie does and Mono lacks. No window is made.
+        /// </summary>
+        protected override void CreateHandle() {
+            if ((System.Environment.OSVersion.Platform == System.PlatformID.Win32NT)) {
+                base.CreateHandle();
+                return;
+            }
+            if ((this.ocx == null)) {
+                this.ocx = ((EDOfficeLib._DEDOffice)(Microsoft.VisualBasic.Interaction.CreateObject("EDOfficeLib.EDOffice", "")));
+                this.CreateSink();
+                System.Guid iid = typeof(EDOfficeLib._DEDOfficeEvents).GUID;
+                System.Runtime.InteropServices.ComTypes.IConnectionPoint point;
+                ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(this.ocx)).FindConnectionPoint(ref iid, out point);
+                int adviseCookie;
+                point.Advise(this.eventMulticaster, out adviseCookie);
             }
         }
         

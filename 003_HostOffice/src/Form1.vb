@@ -2,7 +2,7 @@ Public Class Form1
 
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
 
-        If Dialog1.ShowDialog() <> Windows.Forms.DialogResult.None Then
+        If Dialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
             ' Each choice code maps to one ProgID, and codes outside 1 to 5 create nothing.
             ' Automating compares GetCurrentProgID against these same strings, so keep the two in
