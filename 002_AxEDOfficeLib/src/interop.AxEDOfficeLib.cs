@@ -2393,8 +2393,10 @@ namespace AxEDOfficeLib {
         /// <summary>
         /// Off Windows, Mono's AxHost hosts no ActiveX control: its CreateHandle throws and GetOcx
         /// stays null. There the host's part is done here, once: the control is made by its ProgID,
-        /// the sink is created, and the multicaster is advised on the control's connection point,
-        /// which is what AxHost.ConnectionPointCookie does and Mono lacks. No window is made.
+        /// and the event multicaster is advised on the control's connection point, which is what
+        /// CreateSink does through AxHost.ConnectionPointCookie. CreateSink itself is not run:
+        /// Mono's cookie throws, and its finalizer throws again and ends the process. No window is
+        /// made.
         /// </summary>
         protected override void CreateHandle() {
             if ((System.Environment.OSVersion.Platform == System.PlatformID.Win32NT)) {
@@ -2403,7 +2405,7 @@ namespace AxEDOfficeLib {
             }
             if ((this.ocx == null)) {
                 this.ocx = ((EDOfficeLib._DEDOffice)(Microsoft.VisualBasic.Interaction.CreateObject("EDOfficeLib.EDOffice", "")));
-                this.CreateSink();
+                this.eventMulticaster = new AxEDOfficeEventMulticaster(this);
                 System.Guid iid = typeof(EDOfficeLib._DEDOfficeEvents).GUID;
                 System.Runtime.InteropServices.ComTypes.IConnectionPoint point;
                 ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(this.ocx)).FindConnectionPoint(ref iid, out point);
