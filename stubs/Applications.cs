@@ -201,22 +201,26 @@ namespace OfficeStandIns
             int delta = text.Length - length;
             foreach (Bookmark bookmark in Bookmarks)
             {
-                int end = Move(bookmark.Start + bookmark.Length, start, length, delta);
-                bookmark.Start = Move(bookmark.Start, start, length, delta);
+                int end = Move(bookmark.Start + bookmark.Length, start, length, delta, false);
+                bookmark.Start = Move(bookmark.Start, start, length, delta, true);
                 bookmark.Length = Math.Max(0, end - bookmark.Start);
             }
             foreach (Revision revision in Revisions)
             {
-                revision.Start = Move(revision.Start, start, length, delta);
+                revision.Start = Move(revision.Start, start, length, delta, true);
             }
             Cursor = start + text.Length;
             SelectionLength = 0;
             Saved = false;
         }
 
-        private static int Move(int position, int start, int length, int delta)
+        /// <summary>
+        /// Where a position goes when length characters at start become delta more. Text put in
+        /// just at a position moves it along when it starts something, and not when it ends one.
+        /// </summary>
+        private static int Move(int position, int start, int length, int delta, bool starts)
         {
-            if (position >= start + length)
+            if (position > start + length || (position == start + length && (starts || length > 0)))
             {
                 return position + delta;
             }

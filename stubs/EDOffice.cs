@@ -1233,15 +1233,14 @@ namespace OfficeStandIns
             {
                 size = Size.Ceiling(graphics.MeasureString(text == "" ? " " : text, font));
             }
-            using (Bitmap picture = new Bitmap(Math.Max(size.Width, 1), Math.Max(size.Height, 1)))
+            // Not disposed: the clipboard keeps the picture and reads it when it is asked for.
+            Bitmap picture = new Bitmap(Math.Max(size.Width, 1), Math.Max(size.Height, 1));
+            using (Graphics graphics = Graphics.FromImage(picture))
             {
-                using (Graphics graphics = Graphics.FromImage(picture))
-                {
-                    graphics.Clear(Color.White);
-                    graphics.DrawString(text, font, Brushes.Black, 0, 0);
-                }
-                Clipboard.SetImage(picture);
+                graphics.Clear(Color.White);
+                graphics.DrawString(text, font, Brushes.Black, 0, 0);
             }
+            Clipboard.SetImage(picture);
             return Ok();
         }
 
