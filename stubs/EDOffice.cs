@@ -1850,7 +1850,7 @@ namespace OfficeStandIns
             {
                 try
                 {
-                    Ftp(remoteFile, WebRequestMethods.Ftp.GetFileSize).GetResponse().Close();
+                    Ftp(remoteFile, WebRequestMethods.Ftp.GetDateTimestamp).GetResponse().Close();
                     return Fail(ErrorRefused);
                 }
                 catch (WebException)
