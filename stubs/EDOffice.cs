@@ -1251,9 +1251,13 @@ namespace OfficeStandIns
 
         public bool WordPasteSpecialFromClipboard(WdPasteDataType lFormatType, bool vFloatOverText, object inDocPos)
         {
+            if (lFormatType == WdPasteDataType.wdPasteText)
+            {
+                return WordPasteFromClipboard(inDocPos);
+            }
             if (lFormatType != WdPasteDataType.wdPasteBitmap)
             {
-                return Enum.IsDefined(typeof(WdPasteDataType), lFormatType) ? WordPasteFromClipboard(inDocPos) : Fail(ErrorBadArgument);
+                return Fail(ErrorBadArgument);
             }
             return WordInsert(inDocPos, () =>
             {

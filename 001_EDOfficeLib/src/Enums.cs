@@ -39,10 +39,8 @@ namespace EDOfficeLib
     /// <summary>The formats of WordPasteSpecialFromClipboard, with the values of Word's WdPasteDataType.</summary>
     public enum WdPasteDataType
     {
-        wdPasteRTF = 1,
         wdPasteText = 2,
         wdPasteBitmap = 4,
-        wdPasteHTML = 10,
     }
 
     /// <summary>The file commands that DisableFileCommand turns off.</summary>
@@ -55,8 +53,7 @@ namespace EDOfficeLib
     /// <summary>The standard (title bar) commands that DisableStandardCommand turns off.</summary>
     public enum CommandType
     {
-        cmdTypeSave = 1,
-        cmdTypeClose = 2,
+        cmdTypeClose = 1,
     }
 
     /// <summary>What PrintOut prints, with the values of Word's WdPrintOutRange.</summary>

@@ -45,7 +45,9 @@ public class EventProviderTests
         events.DocumentOpened += First;
         events.BeforeDocumentSaved += Second;
         control.CreateNew("Word.Application");
-        control.SaveAs(System.IO.Path.GetTempFileName(), Type.Missing);
+        string path = System.IO.Path.GetTempFileName();
+        control.SaveAs(path, Type.Missing);
+        System.IO.File.Delete(path);
         Assert.Equal(0, first);
         Assert.Equal(1, second);
     }
