@@ -67,7 +67,11 @@ public class DocumentTests : IDisposable
         Assert.True(Office.OpenVisio(letter, 0) && Office.GetCurrentProgID() == "Visio.Application");
         Assert.True(Office.NewProject() && Office.GetCurrentProgID() == "MSProject.Application");
         Assert.True(Office.OpenProject(letter, null, null, null, null, null, null, null, null, null, null, null, null, null, null, null));
-        Assert.True(Office.OpenWord(letter) && Office.CreateNew("Word.Application"));
+        Assert.True(Office.OpenWord(letter));
+        host.Application.Selection.TypeText("To ");
+        Assert.True(Office.CloseDoc(true));
+        Assert.Equal("To Dear reader", File.ReadAllText(letter));
+        Assert.True(Office.Open(letter, "Excel.Application") && Office.ExcelGetCellValue(1, 1) == "To Dear reader");
         Assert.True(Office.IsOfficeInstalled("Excel.Application"));
         Assert.False(Office.IsOfficeInstalled("Nothing.Application"));
         Assert.Equal("16.0", Office.GetOfficeVersion());
