@@ -378,36 +378,26 @@ namespace OfficeStandIns
             }
         }
 
-        /// <summary>Moves the cells at or past index (a row, or a column) by delta.</summary>
+        /// <summary>
+        /// Moves the cells, sizes and page breaks at or past index (a row, or a column) by delta;
+        /// a deletion drops those at index itself.
+        /// </summary>
         public void Shift(bool rows, int index, int delta)
         {
-            Dictionary<Tuple<int, int>, string> cells = new Dictionary<Tuple<int, int>, string>();
-            foreach (KeyValuePair<Tuple<int, int>, string> cell in Cells)
+            Func<int, bool> kept = at => !(delta < 0 && at == index);
+            Func<int, int> moved = at => at >= index ? at + delta : at;
+            Cells = Cells.Where(c => kept(rows ? c.Key.Item2 : c.Key.Item1)).ToDictionary(
+                c => rows ? Tuple.Create(c.Key.Item1, moved(c.Key.Item2)) : Tuple.Create(moved(c.Key.Item1), c.Key.Item2), c => c.Value);
+            if (rows)
             {
-                int column = cell.Key.Item1, row = cell.Key.Item2;
-                int at = rows ? row : column;
-                if (delta < 0 && at == index)
-                {
-                    continue;
-                }
-                if (at >= index)
-                {
-                    at += delta;
-                }
-                cells[rows ? Tuple.Create(column, at) : Tuple.Create(at, row)] = cell.Value;
+                RowHeights = RowHeights.Where(h => kept(h.Key)).ToDictionary(h => moved(h.Key), h => h.Value);
+                RowBreaks = new SortedSet<int>(RowBreaks.Where(kept).Select(moved));
             }
-            Cells = cells;
-            Dictionary<int, double> sizes = rows ? RowHeights : ColumnWidths;
-            Dictionary<int, double> moved = sizes.Where(s => !(delta < 0 && s.Key == index)).ToDictionary(s => s.Key >= index ? s.Key + delta : s.Key, s => s.Value);
-            sizes.Clear();
-            foreach (KeyValuePair<int, double> size in moved)
+            else
             {
-                sizes[size.Key] = size.Value;
+                ColumnWidths = ColumnWidths.Where(w => kept(w.Key)).ToDictionary(w => moved(w.Key), w => w.Value);
+                ColumnBreaks = new SortedSet<int>(ColumnBreaks.Where(kept).Select(moved));
             }
-            SortedSet<int> breaks = rows ? RowBreaks : ColumnBreaks;
-            List<int> kept = breaks.Where(b => !(delta < 0 && b == index)).Select(b => b >= index ? b + delta : b).ToList();
-            breaks.Clear();
-            breaks.UnionWith(kept);
             Workbook.Saved = false;
         }
     }

@@ -863,7 +863,7 @@ namespace OfficeStandIns
         }
 
         /// <summary>Puts text at inDocPos of the open, editable Word document.</summary>
-        private bool WordInsert(object inDocPos, Func<string> text)
+        private bool WordInsert(object inDocPos, Func<WordDocument, string> text)
         {
             WordDocument document = Editable<WordDocument>();
             if (document == null)
@@ -875,7 +875,7 @@ namespace OfficeStandIns
             {
                 return Fail(ErrorBadArgument);
             }
-            string value = text();
+            string value = text(document);
             if (value == null)
             {
                 return false;
@@ -886,12 +886,12 @@ namespace OfficeStandIns
 
         public bool WordInsertText(string text, object inDocPos)
         {
-            return WordInsert(inDocPos, () => text ?? "");
+            return WordInsert(inDocPos, d => text ?? "");
         }
 
         public bool WordInsertFile(string filePath, object inDocPos)
         {
-            return WordInsert(inDocPos, () => File.Exists(filePath) ? File.ReadAllText(filePath) : Missed(ErrorMissingFile));
+            return WordInsert(inDocPos, d => File.Exists(filePath) ? File.ReadAllText(filePath) : Missed(ErrorMissingFile));
         }
 
         private string Missed(int code)
@@ -924,18 +924,18 @@ namespace OfficeStandIns
 
         public bool WordInsertPicture(string filePath, bool inlineObject, object inDocPos)
         {
-            return WordInsert(inDocPos, () => Picture((WordDocument)Document, filePath, inlineObject));
+            return WordInsert(inDocPos, d => Picture(d, filePath, inlineObject));
         }
 
         public bool WordInsertBreak(WdBreakType breakType)
         {
             if (breakType == WdBreakType.wdLineBreak)
             {
-                return WordInsert(Missing.Value, () => "\n");
+                return WordInsert(Missing.Value, d => "\n");
             }
             if (breakType == WdBreakType.wdPageBreak || breakType == WdBreakType.wdSectionBreakNextPage || breakType == WdBreakType.wdSectionBreakContinuous)
             {
-                return WordInsert(Missing.Value, () => "\f");
+                return WordInsert(Missing.Value, d => "\f");
             }
             return Fail(ErrorBadArgument);
         }
@@ -1210,11 +1210,12 @@ namespace OfficeStandIns
             {
                 return false;
             }
-            if (Selected(document) == "")
+            string text = Selected(document);
+            if (text == "")
             {
                 return Fail(ErrorBadArgument);
             }
-            Clipboard.SetText(Selected(document));
+            Clipboard.SetText(text);
             return Ok();
         }
 
@@ -1246,7 +1247,7 @@ namespace OfficeStandIns
 
         public bool WordPasteFromClipboard(object inDocPos)
         {
-            return WordInsert(inDocPos, () => Clipboard.ContainsText() ? Clipboard.GetText() : Missed(ErrorBadArgument));
+            return WordInsert(inDocPos, d => Clipboard.ContainsText() ? Clipboard.GetText() : Missed(ErrorBadArgument));
         }
 
         public bool WordPasteSpecialFromClipboard(WdPasteDataType lFormatType, bool vFloatOverText, object inDocPos)
@@ -1259,7 +1260,7 @@ namespace OfficeStandIns
             {
                 return Fail(ErrorBadArgument);
             }
-            return WordInsert(inDocPos, () =>
+            return WordInsert(inDocPos, d =>
             {
                 Image image = Clipboard.GetImage();
                 if (image == null)
@@ -1268,7 +1269,7 @@ namespace OfficeStandIns
                 }
                 string path = GetTempFilePath("clipboard" + Guid.NewGuid().ToString("N") + ".png");
                 image.Save(path, ImageFormat.Png);
-                return Picture((WordDocument)Document, path, !vFloatOverText);
+                return Picture(d, path, !vFloatOverText);
             });
         }
 
