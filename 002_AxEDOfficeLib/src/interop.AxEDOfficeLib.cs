@@ -17,14 +17,15 @@ namespace AxEDOfficeLib {
     [ClsidAttribute("{7677e74e-5831-4c9e-a2dd-9b1ef9df2db4}")]
     public class AxEDOffice : System.Windows.Forms.AxHost {
         /// <summary>
-        /// Null until AttachInterfaces succeeds. Every member tests it first, so calls made before
-        /// the control's handle exists fail fast instead of with a NullReferenceException.
+        /// Null until AttachInterfaces succeeds, or off Windows until CreateHandle has made the
+        /// control. Every member tests it first, so calls made before the control's handle exists
+        /// fail fast instead of with a NullReferenceException.
         /// </summary>
         private EDOfficeLib._DEDOffice ocx;
         private AxEDOfficeEventMulticaster eventMulticaster;
         /// <summary>
         /// Created in CreateSink and used only by DetachSink. It is null whenever sink creation
-        /// failed.
+        /// failed, and off Windows, where CreateHandle advises the multicaster without a cookie.
         /// </summary>
         private AxHost.ConnectionPointCookie cookie;
         /// <summary>
@@ -2427,9 +2428,9 @@ namespace AxEDOfficeLib {
         }
         
         /// <summary>
-        /// Sets the ocx field that every property and method checks. Until this runs, or if the
-        /// cast to _DEDOffice fails (the exception is swallowed), ocx stays null and every member
-        /// throws InvalidActiveXStateException.
+        /// Sets the ocx field that every property and method checks (off Windows, CreateHandle
+        /// sets it instead). Until this runs, or if the cast to _DEDOffice fails (the exception is
+        /// swallowed), ocx stays null and every member throws InvalidActiveXStateException.
         /// </summary>
         protected override void AttachInterfaces() {
             try {
