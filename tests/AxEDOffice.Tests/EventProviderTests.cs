@@ -3,7 +3,7 @@ using EDOfficeLib;
 using OfficeStandIns;
 using Xunit;
 
-/// <summary>The event provider of 001_EDOfficeLib, on the control's stand-in as its container.</summary>
+/// <summary>The event provider of EDOfficeLib, on the control's stand-in as its container.</summary>
 public class EventProviderTests
 {
     private readonly EDOffice control = new EDOffice();
