@@ -670,7 +670,6 @@ namespace AxEDOfficeLib {
                     filterName,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             // GetMethod by name alone assumes _DEDOffice declares exactly one member with this
             // name. A second one would raise AmbiguousMatchException.
@@ -678,7 +677,7 @@ namespace AxEDOfficeLib {
             // Invoke wraps any exception thrown by the control in TargetInvocationException. The
             // direct-call overload lets the COM exception through unwrapped, so callers see
             // different exception types depending on the overload.
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -705,10 +704,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("NewWord");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -743,10 +741,9 @@ namespace AxEDOfficeLib {
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("OpenWord");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -770,10 +767,9 @@ namespace AxEDOfficeLib {
             }
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("NewExcel");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -811,10 +807,9 @@ namespace AxEDOfficeLib {
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("OpenExcel");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -887,10 +882,9 @@ namespace AxEDOfficeLib {
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("NewProject");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -931,10 +925,9 @@ namespace AxEDOfficeLib {
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("OpenProject");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1067,10 +1060,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     filePath,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("WordInsertFile");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1096,10 +1088,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     text,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("WordInsertText");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1126,10 +1117,9 @@ namespace AxEDOfficeLib {
                     filePath,
                     inlineObject,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("WordInsertPicture");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1169,10 +1159,9 @@ namespace AxEDOfficeLib {
                     which,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("WordGotoItem");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1285,10 +1274,9 @@ namespace AxEDOfficeLib {
             // Missing.Value fills inDocPos.
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("WordPasteFromClipboard");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1315,10 +1303,9 @@ namespace AxEDOfficeLib {
                     lFormatType,
                     vFloatOverText,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("WordPasteSpecialFromClipboard");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1501,10 +1488,9 @@ namespace AxEDOfficeLib {
                     progId,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("HttpOpenFileFromStream");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1531,10 +1517,9 @@ namespace AxEDOfficeLib {
                     webUrl,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("HttpDownloadFileToTempDir");
-            string retVal = ((string)(targetMethod.Invoke(this.ocx, varArgs)));
+            string retVal = ((string)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1561,10 +1546,9 @@ namespace AxEDOfficeLib {
                     webUrl,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("FtpConnect");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1633,10 +1617,9 @@ namespace AxEDOfficeLib {
             // Missing.Value fills refFileName.
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("GetTempFilePath");
-            string retVal = ((string)(targetMethod.Invoke(this.ocx, varArgs)));
+            string retVal = ((string)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1728,10 +1711,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     protectType,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("ProtectDoc");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1757,10 +1739,9 @@ namespace AxEDOfficeLib {
             // need the other overload.
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("UnProtectDoc");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -1830,10 +1811,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     fitType,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("ViewZoomTo");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2022,10 +2002,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     fileName,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("Open");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2062,10 +2041,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     filePath,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("SaveAs");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2091,10 +2069,9 @@ namespace AxEDOfficeLib {
             // are kept.
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("CloseDoc");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2141,10 +2118,9 @@ namespace AxEDOfficeLib {
             // Missing.Value fills filter.
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("OpenFileDialog");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2169,10 +2145,9 @@ namespace AxEDOfficeLib {
             // Missing.Value fills filter.
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("SaveFileDialog");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2213,10 +2188,9 @@ namespace AxEDOfficeLib {
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("PrintOut");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2298,10 +2272,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     localFilePath,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("HttpAddPostFile");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2327,10 +2300,9 @@ namespace AxEDOfficeLib {
             object[] paramsArray = new object[] {
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("HttpAddPostOpenedFile");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
@@ -2357,10 +2329,9 @@ namespace AxEDOfficeLib {
                     webUrl,
                     System.Reflection.Missing.Value,
                     System.Reflection.Missing.Value};
-            object[] varArgs = paramsArray;
             System.Type targetType = typeof(EDOfficeLib._DEDOffice);
             System.Reflection.MethodInfo targetMethod = targetType.GetMethod("HttpPost");
-            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, varArgs)));
+            bool retVal = ((bool)(targetMethod.Invoke(this.ocx, paramsArray)));
             return retVal;
         }
         
