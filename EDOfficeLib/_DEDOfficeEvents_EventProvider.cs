@@ -1806,12 +1806,12 @@ namespace EDOfficeLib
             // This IID names the outgoing event interface. FindConnectionPoint returns the point
             // for exactly that interface, and Advise queries each sink for the same interface, so
             // the sink helper must implement it or every add call throws.
-            Guid IID_Event = new Guid(0x321f8eac, 0x5b6c, 0x40fd, 0x8b, 4, 40, 0x9f, 0xef, 0x4c, 40, 0xa5);
+            Guid IID_Event = typeof(_DEDOfficeEvents).GUID;
             // If the container has no connection point for this IID, the call throws a
             // COMException before either field is assigned. Both stay null, so the next add
             // repeats the lookup.
             m_ConnectionPointContainer.FindConnectionPoint(ref IID_Event, out tempConnectionPoint);
-            m_ConnectionPoint = (IConnectionPoint)tempConnectionPoint;
+            m_ConnectionPoint = tempConnectionPoint;
             // The list is created together with the connection point. Every add and remove relies
             // on the two being null together or non-null together.
             m_aEventSinkHelpers = new ArrayList();
