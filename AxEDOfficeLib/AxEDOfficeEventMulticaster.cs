@@ -5,7 +5,7 @@ namespace AxEDOfficeLib {
     
     /// <summary>
     /// With ClassInterfaceType.None, COM sees only the _DEDOfficeEvents interface this class
-    /// implements, so the viewer can call these handlers through that event interface and no class
+    /// implements, so the control can call these handlers through that event interface and no class
     /// interface is exposed.
     /// </summary>
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
@@ -67,7 +67,7 @@ namespace AxEDOfficeLib {
         
         /// <summary>
         /// The right-click and double-click notifications likewise carry no cancel flag or cursor
-        /// position back to the viewer.
+        /// position back to the control.
         /// </summary>
         public virtual void WindowBeforeRightClick() {
             System.EventArgs e = new System.EventArgs();
@@ -121,7 +121,7 @@ namespace AxEDOfficeLib {
         
         /// <summary>
         /// The spreadsheet events below pass no sheet, range or workbook identity. A handler that
-        /// needs one must query the viewer itself.
+        /// needs one must query the control itself.
         /// </summary>
         public virtual void SheetActivate() {
             System.EventArgs e = new System.EventArgs();
